@@ -9,6 +9,7 @@ Namespace ASP
 
     Public Class cssd_kitproduction_aspx
         Inherits Global.CSSD_KitProduction
+        Implements System.Web.SessionState.IRequiresSessionState
 
         Private Shared __initialized As Boolean
 

@@ -143,7 +143,6 @@
                                                         <thead class="reportTableHead">
                                                             <tr>
                                                                 <th style="width: 1%;" align="center">
-                                                                    <input type="checkbox" id="ChkMarkall" runat="server" />
                                                                 </th>
                                                                 <th style="width: 2%;" nowrap>Sl.No
                                                                 </th>
@@ -168,6 +167,7 @@
                                                                 <th style="text-align: right; width: 1%;" nowrap>
                                                                 </th>
                                                                 <th style="width: 1%;" class="chkSelect" nowrap>Set Expiry
+                                                                    <input type="checkbox" id="ChkMarkall" runat="server" />
                                                                 </th>
                                                                 <th style="text-align: right; width: 0.7%;" nowrap>Edit
                                                                 </th>
@@ -175,7 +175,6 @@
                                                                 </th>
                                                             </tr>
                                                         </thead>
-                                                    </table>
                                                 </HeaderTemplate>
                                                 <ItemTemplate>
                                                     <tr>
@@ -322,6 +321,7 @@
                                                                      ImageUrl="../img/boxclose.png" alt="clear" CommandName="ClearItem" />
                                                             </td>
                                                         </tr>
+                                                    </table>
                                                 </FooterTemplate>
                                             </asp:Repeater>
                                             <input type="hidden" id="hdnMode" runat="server" />
@@ -372,6 +372,21 @@
 
                                 <asp:Repeater runat="server" ID="rptSearchProduct">
                                     <HeaderTemplate>
+                                        <table id="tblSearchProduct" style="width: 100%;" border="0" cellspacing="0" cellpadding="0">
+                                            <thead class="reportTableHead">
+                                                <tr>
+                                                <th style="width: 3%; text-align: left;">Sl.No</th>
+                                                <th style="width: 6.5%; text-align: left;">Production No</th>
+                                                <th style="width: 10%; text-align: left;">Date</th>
+                                                <th style="width: 10%; text-align: left;">Expiry Date</th>
+                                                <th style="width: 15%; text-align: left;">Item</th>
+                                                <th style="width: 5%; text-align: right; padding-right: 5%;">Qty</th>
+                                                <th style="width: 10%; text-align: left;">Batch</th>
+                                                <th style="width: 10%; text-align: left;">Type</th>
+                                                <th style="width: 10%; text-align: right;">MRP</th>
+                                                <th style="width: 10%; text-align: left; padding-left: 5px;">Status</th>
+                                                </tr>
+                                            </thead>
                                     </HeaderTemplate>
                                     <ItemTemplate>
                                         <body>
