@@ -23,7 +23,8 @@ database() {
         su postgres -c "psql -qc \"CREATE ROLE cssd LOGIN PASSWORD 'cssd'\""
     su postgres -c "psql -qtAc \"SELECT 1 FROM pg_database WHERE datname='cssd'\"" | grep -q 1 ||
         su postgres -c "psql -qc 'CREATE DATABASE cssd OWNER cssd'"
-    PGPASSWORD=cssd psql -q -h localhost -U cssd -d cssd -v ON_ERROR_STOP=1 -f src/App_Data/schema.sql
+    PGPASSWORD=cssd psql -qtAc "SELECT to_regclass('hospital') IS NULL" -h localhost -U cssd -d cssd | grep -q t &&
+        PGPASSWORD=cssd psql -q -h localhost -U cssd -d cssd -v ON_ERROR_STOP=1 -f src/App_Data/schema.sql || true
 }
 
 build() {

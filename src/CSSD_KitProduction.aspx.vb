@@ -1260,7 +1260,7 @@ Public Class CSSD_KitProduction
 
             rptSearchProduct.DataSource = dt
             rptSearchProduct.DataBind()
-            objGen.RunScript(Me, "setPageNation();", True)
+            objGen.RunScript(Me, "SetPagination();", True)
             If dt.Rows.Count = 0 Then
                 objGen.RunScript(Me, "ShowError('Warning','No Data found in given criteria');", False)
             End If

@@ -1,8 +1,5 @@
 SET client_min_messages = warning;
--- Kit Production data, PostgreSQL. Applied by the README's commands.
-DROP TABLE IF EXISTS hospital, outlet, med_category, item, kit_ingredient, item_stock, sterilization_type,
-    production, production_ingredient, mandatory_field, user_menu CASCADE;
-
+-- Kit Production data, PostgreSQL. Applied by the README's commands to a database without it.
 -- The page's search criteria truncate the production date.
 CREATE OR REPLACE FUNCTION trunc(timestamp) RETURNS date AS 'SELECT $1::date' LANGUAGE sql IMMUTABLE;
 
