@@ -1902,11 +1902,18 @@ Namespace ASP
         End Sub
 
         <DebuggerNonUserCode()>
+        Private Sub __BuildControl__control97(ByVal __ctrl As Control)
+            Dim parser As IParserAccessor = CType(__ctrl, IParserAccessor)
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & Space(40) & "</table>" & vbCrLf & Space(36)))
+        End Sub
+
+        <DebuggerNonUserCode()>
         Private Function __BuildControlrptSearchProduct() As Repeater
             Dim ctrl As Repeater = New Repeater()
             Me.rptSearchProduct = ctrl
             ctrl.HeaderTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf Me.__BuildControl__control92))
             ctrl.ItemTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf Me.__BuildControl__control93))
+            ctrl.FooterTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf Me.__BuildControl__control97))
             ctrl.ID = "rptSearchProduct"
             Return ctrl
         End Function

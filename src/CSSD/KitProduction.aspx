@@ -596,6 +596,9 @@
                                             </tr>
                                         </body>
                                     </ItemTemplate>
+                                    <FooterTemplate>
+                                        </table>
+                                    </FooterTemplate>
                                 </asp:Repeater>
                             </div>
                         </div>
