@@ -13,7 +13,7 @@
     <script type="text/javascript" src="../node_modules/jquery-ui/dist/jquery-ui.min.js"></script>
     <script type="text/javascript">
         jQuery(function ($) {
-            $(".two-digits").keydown(function (event) {
+            $(document).on("keydown", ".two-digits", function (event) {
                 if (event.shiftKey == true) {
                     event.preventDefault();
                 }
