@@ -8,7 +8,9 @@ Public Class PageTests
     End Sub
 
     Private Shared Function Loaded(kits As String, ParamArray extraSql() As String) As WebForm
-        TestData.Execute(String.Join(";", extraSql) & ";SELECT 1")
+        For Each sql As String In extraSql
+            TestData.Execute(sql)
+        Next
         Dim page = WebForm.SignedIn()
         page.SetFields("txtMedicine", "Dressing Kit", "hdnMedicine", "K1", "txtQuantity", kits)
         page.Click("btnLoadIngredients")

@@ -7,7 +7,7 @@ Imports Npgsql
 ' gauze in two batches (the later-made batch expiring first), sutures, and a bandage outside the kit.
 Public Module TestData
 
-    Public Sub Reset(ParamArray extraSql() As String)
+    Public Sub Reset()
         Execute("TRUNCATE outlet, med_category, item, kit_ingredient, item_stock, sterilization_type, production, " &
                 "production_ingredient, mandatory_field, user_menu CASCADE;" &
                 "INSERT INTO outlet VALUES ('C1', 'CSSD Store', 'C'), ('P1', 'Pharmacy', 'P');" &
@@ -19,14 +19,11 @@ Public Module TestData
                 " ('C1', 'G1', 'GB2', '2027-03-31', 3, 1.25, 2, 'B', 1, 1, 'T1', 5, 'P', 'GRN', 'D2', '2026-02-05', 2, 'SU1')," &
                 " ('C1', 'S1', 'SB1', '2028-01-31', 10, 12, 20, 'B', 1, 1, 'T1', 5, 'P', 'GRN', 'D3', '2026-03-05', 3, 'SU1')," &
                 " ('C1', 'B1', 'BB1', '2028-05-31', 8, 25, 30, 'B', 1, 1, 'T1', 5, 'P', 'GRN', 'D4', '2026-04-05', 4, 'SU2');" &
-                "INSERT INTO sterilization_type VALUES ('ST1', 'Autoclave'), ('ST2', 'ETO');" & String.Join(";", extraSql))
+                "INSERT INTO sterilization_type VALUES ('ST1', 'Autoclave'), ('ST2', 'ETO')")
     End Sub
 
     Public Sub Execute(ByVal sql As String)
-        Using con As New NpgsqlConnection(ConfigurationManager.ConnectionStrings("CAS").ConnectionString), cmd As New NpgsqlCommand(sql, con)
-            con.Open()
-            cmd.ExecuteNonQuery()
-        End Using
+        Value(sql)
     End Sub
 
     Public Function Value(ByVal sql As String) As Object
