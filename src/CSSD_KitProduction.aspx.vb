@@ -267,7 +267,7 @@ Public Class CSSD_KitProduction
                     retStr.AppendLine("<Ul>")
                 End If
                 For Each dr As DataRow In dt.Rows
-                    retStr.AppendLine("<li><a href=""javascript:InsertMedProduct('" & JsArg(dr("ITC_DESC")) & "','" & JsArg(dr("IT_CODE")) & "','" & JsArg(dr("ITN_ORIGINALMRP")) & "','" & JsArg(dr("ITN_MRP")) & "','" & JsArg(dr("ITC_MRPTYPE")) & "');"">" & HighlightMatch(dr("ITC_DESC").ToString(), paramData("sFilter").Replace(".", "\."), paramData("sFilter").ToString()) & "</a></li>")
+                    retStr.AppendLine("<li><a href=""javascript:InsertMedProduct('" & JsArg(dr("ITC_DESC")) & "','" & JsArg(dr("IT_CODE")) & "','" & JsArg(dr("ITN_ORIGINALMRP")) & "','" & JsArg(dr("ITN_MRP")) & "','" & JsArg(dr("ITC_MRPTYPE")) & "');"">" & HighlightMatch(dr("ITC_DESC").ToString(), System.Text.RegularExpressions.Regex.Escape(paramData("sFilter").ToString()), paramData("sFilter").ToString()) & "</a></li>")
                 Next
                 If dt.Rows.Count > 0 Then
                     retStr.AppendLine("</Ul>")
@@ -283,7 +283,7 @@ Public Class CSSD_KitProduction
                     retStr.AppendLine("<Ul>")
                 End If
                 For Each dr As DataRow In dt.Rows
-                    retStr.AppendLine("<li><a href=""javascript:InsertMedItem('" & JsArg(dr("ITC_DESC")) & "','" & JsArg(dr("IT_CODE")) & "','" & JsArg(dr("ITN_ORIGINALMRP")) & "','" & JsArg(dr("ITN_MRP")) & "','" & JsArg(dr("ITC_MRPTYPE")) & "');"">" & HighlightMatch(dr("ITC_DESC").ToString(), paramData("sFilter").Replace(".", "\."), paramData("sFilter").ToString()) & "</a></li>")
+                    retStr.AppendLine("<li><a href=""javascript:InsertMedItem('" & JsArg(dr("ITC_DESC")) & "','" & JsArg(dr("IT_CODE")) & "','" & JsArg(dr("ITN_ORIGINALMRP")) & "','" & JsArg(dr("ITN_MRP")) & "','" & JsArg(dr("ITC_MRPTYPE")) & "');"">" & HighlightMatch(dr("ITC_DESC").ToString(), System.Text.RegularExpressions.Regex.Escape(paramData("sFilter").ToString()), paramData("sFilter").ToString()) & "</a></li>")
                 Next
                 If dt.Rows.Count > 0 Then
                     retStr.AppendLine("</Ul>")
@@ -304,7 +304,7 @@ Public Class CSSD_KitProduction
                     retStr.AppendLine("<Ul>")
                 End If
                 For Each dr As DataRow In dt.Rows
-                    retStr.AppendLine("<li><a href=""javascript:InsertMedCat('" & JsArg(dr("MCC_DESC")) & "','" & JsArg(dr("MC_CODE")) & "');"">" & HighlightMatch(dr("MCC_DESC").ToString(), System.Text.RegularExpressions.Regex.Escape(paramData("sFilter").ToString()).Replace(".", "\."), paramData("sFilter").ToString()) & "</a></li>")
+                    retStr.AppendLine("<li><a href=""javascript:InsertMedCat('" & JsArg(dr("MCC_DESC")) & "','" & JsArg(dr("MC_CODE")) & "');"">" & HighlightMatch(dr("MCC_DESC").ToString(), System.Text.RegularExpressions.Regex.Escape(paramData("sFilter").ToString()), paramData("sFilter").ToString()) & "</a></li>")
 
                 Next
                 If dt.Rows.Count > 0 Then
@@ -331,9 +331,9 @@ Public Class CSSD_KitProduction
                             strConsumable = ""
                         End If
                         If desc = "AL" Then
-                            retStr.AppendLine("<li><a href=""javascript:FillMedList('" & JsArg(dr("MedDesc")) & "','" & JsArg(dr("MedCode")) & "', '" & JsArg(dr("MC_CODE")) & "','" & JsArg(dr("MCC_DESC")) & "' ,'" & JsArg(dr("Itc_Alias")) & "','" & strConsumable & "' );"">" & HighlightMatch(dr("Itc_Alias").ToString(), paramData("sFilter").Replace(".", "\."), paramData("sFilter").ToString()) & "<i style=""padding-left:10px; margin-top: -11px; float:right""> " & strConsumable & "</i><div class=""Clear""></div></a></li>")
+                            retStr.AppendLine("<li><a href=""javascript:FillMedList('" & JsArg(dr("MedDesc")) & "','" & JsArg(dr("MedCode")) & "', '" & JsArg(dr("MC_CODE")) & "','" & JsArg(dr("MCC_DESC")) & "' ,'" & JsArg(dr("Itc_Alias")) & "','" & strConsumable & "' );"">" & HighlightMatch(dr("Itc_Alias").ToString(), System.Text.RegularExpressions.Regex.Escape(paramData("sFilter").ToString()), paramData("sFilter").ToString()) & "<i style=""padding-left:10px; margin-top: -11px; float:right""> " & strConsumable & "</i><div class=""Clear""></div></a></li>")
                         Else
-                            retStr.AppendLine("<li><a href=""javascript:FillMedList('" & JsArg(dr("MedDesc")) & "','" & JsArg(dr("MedCode")) & "', '" & JsArg(dr("MC_CODE")) & "','" & JsArg(dr("MCC_DESC")) & "' ,'" & JsArg(dr("Itc_Alias")) & "','" & strConsumable & "' );"">" & HighlightMatch(dr("MedDesc").ToString(), paramData("sFilter").Replace(".", "\."), paramData("sFilter").ToString()) & "<i style=""padding-left:10px; margin-top: -11px; float:right""> " & strConsumable & "</i><div class=""Clear""></div></a></li>")
+                            retStr.AppendLine("<li><a href=""javascript:FillMedList('" & JsArg(dr("MedDesc")) & "','" & JsArg(dr("MedCode")) & "', '" & JsArg(dr("MC_CODE")) & "','" & JsArg(dr("MCC_DESC")) & "' ,'" & JsArg(dr("Itc_Alias")) & "','" & strConsumable & "' );"">" & HighlightMatch(dr("MedDesc").ToString(), System.Text.RegularExpressions.Regex.Escape(paramData("sFilter").ToString()), paramData("sFilter").ToString()) & "<i style=""padding-left:10px; margin-top: -11px; float:right""> " & strConsumable & "</i><div class=""Clear""></div></a></li>")
 
 
                         End If
@@ -443,6 +443,7 @@ Public Class CSSD_KitProduction
             End If
             Return sb
         Catch ex As Exception
+            objGen.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
             Return Nothing
         End Try
     End Function
@@ -803,17 +804,17 @@ Public Class CSSD_KitProduction
                     Exit Sub
                 End If
 
-                If txtQuantity.Value = "" Then
+                If Val(txtQuantity.Value) = 0 Then
                     objGen.RunScript(Me, "ShowError('Warning','Batch Quantity cannot be blank');", False)
                     txtQuantity.Focus()
                     LoadMandatoryFields()
                     LoadRights()
                     Exit Sub
                 End If
-                Dim Qty As Integer = CType(ctrl.FindControl("txtQTY"), HtmlInputText).Value
-                Dim Qoh As Integer = CType(ctrl.FindControl("txtQoh"), HtmlInputText).Value
+                Dim Qty As Integer = Val(CType(ctrl.FindControl("txtQTY"), HtmlInputText).Value)
+                Dim Qoh As Integer = Val(CType(ctrl.FindControl("txtQoh"), HtmlInputText).Value)
                 Dim BatQnt As Integer
-                BatQnt = txtQuantity.Value
+                BatQnt = Val(txtQuantity.Value)
                 Dim Valdval As Integer
                 Valdval = Qty Mod BatQnt
                 If Qty < BatQnt Then
@@ -1226,17 +1227,19 @@ Public Class CSSD_KitProduction
                 RunScript("ShowError('Warning','Please Enter from Date')")
                 txtDateFrom.Focus()
                 Exit Sub
-            Else
-
-                objGen.ConvertToDate(txtDateFrom.Value, dtFrom, "dd/MM/yyyy")
+            ElseIf Not objGen.ConvertToDate(txtDateFrom.Value, dtFrom, "dd/MM/yyyy") Then
+                RunScript("ShowError('Warning','Invalid from Date')")
+                txtDateFrom.Focus()
+                Exit Sub
             End If
             If txtDateTo.Value.ToString = "" Then
                 RunScript("ShowError('Warning','Please Enter To Date')")
                 txtDateTo.Focus()
                 Exit Sub
-            Else
-
-                objGen.ConvertToDate(txtDateTo.Value, dtTo, "dd/MM/yyyy")
+            ElseIf Not objGen.ConvertToDate(txtDateTo.Value, dtTo, "dd/MM/yyyy") Then
+                RunScript("ShowError('Warning','Invalid To Date')")
+                txtDateTo.Focus()
+                Exit Sub
             End If
             If dtFrom.ToString.Trim.Length > 0 And dtTo.ToString.Trim.Length > 0 Then
                 strCriteria += "and TRUNC (A.PMD_DATE) BETWEEN TO_DATE ('" & dtFrom.ToString("dd/MM/yyyy") & "', " & " 'dd-MM-yyyy hh24:mi:ss')  And " _
@@ -1268,6 +1271,8 @@ Public Class CSSD_KitProduction
 
         Catch ex As Exception
             dt.Dispose()
+            objGen.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            objGen.RunScript(Me, "ShowError('Warning','Failed Search');", True)
         End Try
     End Sub
 

@@ -57,6 +57,8 @@ Public Class PageTests
         Assert.Contains("FillMedList('Crepe Bandage','B1', 'MC2','DRESSINGS' ,'CB',''", ajax("{""Type"":""GetMedicine"",""sFilter"":""cb"",""oucode"":""C1"",""mc_code"":""MC2""}"))
         Dim batches = page.PageMethod("BindBatch", "{""itemCode"":""G1""}")
         Assert.Matches("GB2 .*31/03/2027.*GB1 .*30/06/2027", batches)
+        TestData.Execute("UPDATE item SET itc_desc = 'Dressing Kit (Large)' WHERE it_code = 'K1'")
+        Assert.Contains("<span style='color:red'>kit (l</span>", ajax("{""Type"":""Medicine"",""sFilter"":""kit (l""}"))
     End Sub
 
     <Fact>
@@ -144,6 +146,9 @@ Public Class PageTests
         page.SetFields("txtStrlizeType", "ST1", "txtDateFrom", Date.Today.AddDays(1).ToString("dd/MM/yyyy", Globalization.CultureInfo.InvariantCulture))
         page.Click("BtnSearch", "postback")
         Assert.True(page.Shows("No Data found in given criteria"))
+        page.SetFields("txtDateFrom", "31/13/2026")
+        page.Click("BtnSearch", "postback")
+        Assert.True(page.Shows("Invalid from Date"))
     End Sub
 
     <Fact>
@@ -154,6 +159,9 @@ Public Class PageTests
         Assert.True(TryAdd(page, "3").Shows("Quantity must be multiples of Batch Qty"))
         Assert.True(TryAdd(page, "10").Shows("Quantity Cannot be greater than Quantity in hand"))
         Assert.True(TryAdd(page, "2", "hidMedicineCode", "S1").Shows("Medicine Already added"))
+        Assert.True(TryAdd(page, "four").Shows("Quantity Cannot be less than Batch Qty"))
+        page.SetFields("txtQuantity", "0")
+        Assert.True(TryAdd(page, "4").Shows("Batch Quantity cannot be blank"))
         Assert.Equal(3, page.RowCount)
     End Sub
 

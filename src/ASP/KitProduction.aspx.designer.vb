@@ -1885,7 +1885,7 @@ Namespace ASP
         Public Sub __DataBind__control96(ByVal sender As Object, ByVal e As EventArgs)
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
             Dim Container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
-            target.SetDataBoundString(0, Convert.ToString(IIf(IsDBNull(Container.DataItem("PMC_CSSDSTATUS")), "", IIf(Container.DataItem("PMC_CSSDSTATUS") = "N", "Not Sterilizad", IIf(Container.DataItem("PMC_CSSDSTATUS") = "Y", "Sterilization Complete", IIf(Container.DataItem("PMC_CSSDSTATUS") = "S", "Sterilization Start", "")))), CultureInfo.CurrentCulture))
+            target.SetDataBoundString(0, Convert.ToString(If(IsDBNull(Container.DataItem("PMC_CSSDSTATUS")), "", IIf(Container.DataItem("PMC_CSSDSTATUS") = "N", "Not Sterilizad", IIf(Container.DataItem("PMC_CSSDSTATUS") = "Y", "Sterilization Complete", IIf(Container.DataItem("PMC_CSSDSTATUS") = "S", "Sterilization Start", "")))), CultureInfo.CurrentCulture))
         End Sub
 
         <DebuggerNonUserCode()>

@@ -590,7 +590,7 @@
                                                 <td style="width: 10%; text-align: left; padding-left: 5px;">
 
 
-                                                    <%# IIf(IsDBNull(Container.DataItem("PMC_CSSDSTATUS")), "", IIf(Container.DataItem("PMC_CSSDSTATUS") = "N", "Not Sterilizad", IIf(Container.DataItem("PMC_CSSDSTATUS") = "Y", "Sterilization Complete", IIf(Container.DataItem("PMC_CSSDSTATUS") = "S", "Sterilization Start", "")))) %>
+                                                    <%# If(IsDBNull(Container.DataItem("PMC_CSSDSTATUS")), "", IIf(Container.DataItem("PMC_CSSDSTATUS") = "N", "Not Sterilizad", IIf(Container.DataItem("PMC_CSSDSTATUS") = "Y", "Sterilization Complete", IIf(Container.DataItem("PMC_CSSDSTATUS") = "S", "Sterilization Start", "")))) %>
                                                 </td>
 
                                             </tr>
