@@ -71,9 +71,7 @@ Public Class PageTests
 
     <Fact>
     Public Sub AddRowAddsTheFootersMedicine()
-        Dim page = Loaded("2")
-        FillFooterWithBandage(page, "4")
-        page.Click(page.Field("imgAdd"), "image")
+        Dim page = TryAdd(Loaded("2"), "4")
         Assert.Equal("G1,G1,S1,B1", RowValues(page, "hdnMedicinecode"))
         Assert.Equal("BB1", page.Fields(page.Rows("hidBatch")(3)))
     End Sub
