@@ -54,7 +54,7 @@ Public Class CSSD_KitProduction
         Dim objHos As New Cylaza.Mediware.CAS.Domain.HospitalBLL
         Dim Cria As New Cylaza.Mediware.CAS.Core.Criteria
         objHo = objHos.Retrieve(Cria)(0)
-        hfDecimalCount.Value = Convert.ToDecimal(objHo.HospitalDecimal)
+        hfDecimalCount.Value = objHo.HospitalDecimal
         If Not IsPostBack Then
             Dim objGen As New GenFunction
             objGen.CheckSession()
@@ -70,8 +70,7 @@ Public Class CSSD_KitProduction
                 SpnOutLte.InnerText = OutLet
                 btSave.Enabled = False
             Catch ex As Exception
-                Dim objGenFunction As New GenFunction
-                objGenFunction.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+                objGen.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
             End Try
             Try
 
@@ -81,8 +80,7 @@ Public Class CSSD_KitProduction
 
 
             Catch ex As Exception
-                Dim objGenFunction2 As New GenFunction
-                objGenFunction2.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+                objGen.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
                 RunScript("ShowError('Warning','Failed to Load Page.');")
             End Try
             loadProductionTypes()
@@ -153,8 +151,7 @@ Public Class CSSD_KitProduction
             LoadMandatoryFields()
             LoadRights()
         Catch ex As Exception
-            Dim objGenFunction2 As New GenFunction
-            objGenFunction2.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            objGen.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
             RunScript("ShowError('Warning','Failed to Fill Product Ingredients.');")
         End Try
     End Sub
@@ -256,9 +253,7 @@ Public Class CSSD_KitProduction
         Dim strConsumable As String = ""
 
         Dim retStr As New System.Text.StringBuilder
-        retStr.Append("")
         Try
-            Dim sReturnString As String
             Dim strType As String
             strType = paramData("Type")
             If strType = "Medicine" Then
@@ -267,7 +262,7 @@ Public Class CSSD_KitProduction
                     retStr.AppendLine("<Ul>")
                 End If
                 For Each dr As DataRow In dt.Rows
-                    retStr.AppendLine("<li><a href=""javascript:InsertMedProduct('" & JsArg(dr("ITC_DESC")) & "','" & JsArg(dr("IT_CODE")) & "','" & JsArg(dr("ITN_ORIGINALMRP")) & "','" & JsArg(dr("ITN_MRP")) & "','" & JsArg(dr("ITC_MRPTYPE")) & "');"">" & HighlightMatch(dr("ITC_DESC").ToString(), System.Text.RegularExpressions.Regex.Escape(paramData("sFilter").ToString()), paramData("sFilter").ToString()) & "</a></li>")
+                    retStr.AppendLine("<li><a href=""javascript:InsertMedProduct('" & JsArg(dr("ITC_DESC")) & "','" & JsArg(dr("IT_CODE")) & "','" & JsArg(dr("ITN_ORIGINALMRP")) & "','" & JsArg(dr("ITN_MRP")) & "','" & JsArg(dr("ITC_MRPTYPE")) & "');"">" & HighlightMatch(dr("ITC_DESC").ToString(), System.Text.RegularExpressions.Regex.Escape(paramData("sFilter")), paramData("sFilter")) & "</a></li>")
                 Next
                 If dt.Rows.Count > 0 Then
                     retStr.AppendLine("</Ul>")
@@ -283,7 +278,7 @@ Public Class CSSD_KitProduction
                     retStr.AppendLine("<Ul>")
                 End If
                 For Each dr As DataRow In dt.Rows
-                    retStr.AppendLine("<li><a href=""javascript:InsertMedItem('" & JsArg(dr("ITC_DESC")) & "','" & JsArg(dr("IT_CODE")) & "','" & JsArg(dr("ITN_ORIGINALMRP")) & "','" & JsArg(dr("ITN_MRP")) & "','" & JsArg(dr("ITC_MRPTYPE")) & "');"">" & HighlightMatch(dr("ITC_DESC").ToString(), System.Text.RegularExpressions.Regex.Escape(paramData("sFilter").ToString()), paramData("sFilter").ToString()) & "</a></li>")
+                    retStr.AppendLine("<li><a href=""javascript:InsertMedItem('" & JsArg(dr("ITC_DESC")) & "','" & JsArg(dr("IT_CODE")) & "','" & JsArg(dr("ITN_ORIGINALMRP")) & "','" & JsArg(dr("ITN_MRP")) & "','" & JsArg(dr("ITC_MRPTYPE")) & "');"">" & HighlightMatch(dr("ITC_DESC").ToString(), System.Text.RegularExpressions.Regex.Escape(paramData("sFilter")), paramData("sFilter")) & "</a></li>")
                 Next
                 If dt.Rows.Count > 0 Then
                     retStr.AppendLine("</Ul>")
@@ -304,7 +299,7 @@ Public Class CSSD_KitProduction
                     retStr.AppendLine("<Ul>")
                 End If
                 For Each dr As DataRow In dt.Rows
-                    retStr.AppendLine("<li><a href=""javascript:InsertMedCat('" & JsArg(dr("MCC_DESC")) & "','" & JsArg(dr("MC_CODE")) & "');"">" & HighlightMatch(dr("MCC_DESC").ToString(), System.Text.RegularExpressions.Regex.Escape(paramData("sFilter").ToString()), paramData("sFilter").ToString()) & "</a></li>")
+                    retStr.AppendLine("<li><a href=""javascript:InsertMedCat('" & JsArg(dr("MCC_DESC")) & "','" & JsArg(dr("MC_CODE")) & "');"">" & HighlightMatch(dr("MCC_DESC").ToString(), System.Text.RegularExpressions.Regex.Escape(paramData("sFilter")), paramData("sFilter")) & "</a></li>")
 
                 Next
                 If dt.Rows.Count > 0 Then
@@ -331,9 +326,9 @@ Public Class CSSD_KitProduction
                             strConsumable = ""
                         End If
                         If desc = "AL" Then
-                            retStr.AppendLine("<li><a href=""javascript:FillMedList('" & JsArg(dr("MedDesc")) & "','" & JsArg(dr("MedCode")) & "', '" & JsArg(dr("MC_CODE")) & "','" & JsArg(dr("MCC_DESC")) & "' ,'" & JsArg(dr("Itc_Alias")) & "','" & strConsumable & "' );"">" & HighlightMatch(dr("Itc_Alias").ToString(), System.Text.RegularExpressions.Regex.Escape(paramData("sFilter").ToString()), paramData("sFilter").ToString()) & "<i style=""padding-left:10px; margin-top: -11px; float:right""> " & strConsumable & "</i><div class=""Clear""></div></a></li>")
+                            retStr.AppendLine("<li><a href=""javascript:FillMedList('" & JsArg(dr("MedDesc")) & "','" & JsArg(dr("MedCode")) & "', '" & JsArg(dr("MC_CODE")) & "','" & JsArg(dr("MCC_DESC")) & "' ,'" & JsArg(dr("Itc_Alias")) & "','" & strConsumable & "' );"">" & HighlightMatch(dr("Itc_Alias").ToString(), System.Text.RegularExpressions.Regex.Escape(paramData("sFilter")), paramData("sFilter")) & "<i style=""padding-left:10px; margin-top: -11px; float:right""> " & strConsumable & "</i><div class=""Clear""></div></a></li>")
                         Else
-                            retStr.AppendLine("<li><a href=""javascript:FillMedList('" & JsArg(dr("MedDesc")) & "','" & JsArg(dr("MedCode")) & "', '" & JsArg(dr("MC_CODE")) & "','" & JsArg(dr("MCC_DESC")) & "' ,'" & JsArg(dr("Itc_Alias")) & "','" & strConsumable & "' );"">" & HighlightMatch(dr("MedDesc").ToString(), System.Text.RegularExpressions.Regex.Escape(paramData("sFilter").ToString()), paramData("sFilter").ToString()) & "<i style=""padding-left:10px; margin-top: -11px; float:right""> " & strConsumable & "</i><div class=""Clear""></div></a></li>")
+                            retStr.AppendLine("<li><a href=""javascript:FillMedList('" & JsArg(dr("MedDesc")) & "','" & JsArg(dr("MedCode")) & "', '" & JsArg(dr("MC_CODE")) & "','" & JsArg(dr("MCC_DESC")) & "' ,'" & JsArg(dr("Itc_Alias")) & "','" & strConsumable & "' );"">" & HighlightMatch(dr("MedDesc").ToString(), System.Text.RegularExpressions.Regex.Escape(paramData("sFilter")), paramData("sFilter")) & "<i style=""padding-left:10px; margin-top: -11px; float:right""> " & strConsumable & "</i><div class=""Clear""></div></a></li>")
 
 
                         End If
@@ -356,13 +351,12 @@ Public Class CSSD_KitProduction
             End If
 
 
-            sReturnString = retStr.ToString()
-            Return sReturnString
+            Return retStr.ToString()
 
         Catch ex As Exception
             Dim objGenFunction As New GenFunction
             objGenFunction.AddToLogFile("Method : " & MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
-            Return Convert.ToString(0)
+            Return "0"
 
         End Try
 
@@ -456,8 +450,7 @@ Public Class CSSD_KitProduction
         Dim ExpiryDate As DateTime
         Dim Provate As Double
 
-        Dim objGenSession As New GenFunction
-        objGenSession.CheckSession()
+        objGen.CheckSession()
         Try
             Try
                 If hdnMedicine.Value = "" Then
@@ -517,10 +510,7 @@ Public Class CSSD_KitProduction
                                         Return False
                                     End If
 
-                                    Dim tbBatch As New HtmlControls.HtmlInputText
-                                    tbBatch.Value = txtBatch.Value.Trim
-                                    tbBatch.Value = Trim(tbBatch.Value.Replace("'", ""))
-                                    objProduct.BatchNo = tbBatch.Value.Trim
+                                    objProduct.BatchNo = Trim(txtBatch.Value.Trim.Replace("'", ""))
                                     objProduct.ExpiryDate = ExpiryDate
                                     If txtMrp.Value.Trim.Length > 0 Then
                                         objProduct.Mrp = txtMrp.Value.Trim
@@ -560,9 +550,9 @@ Public Class CSSD_KitProduction
                                         objIng.SupplierCode = CType(rptItemSelection.Items(index).FindControl("hdnSupplierCode"), HtmlInputHidden).Value
                                         objIng.TaxCode = CType(rptItemSelection.Items(index).FindControl("hdnTaxCode"), HtmlInputHidden).Value
                                         objIng.MedInc_MH_Code = Session("HoCode")
-                                        objIng.IsEdited = IIf(CType(rptItemSelection.Items(index).FindControl("hidEdited"), HtmlInputHidden).Value = 1, True, False)
-                                        objIng.IsRemoved = IIf(CType(rptItemSelection.Items(index).FindControl("hidRemoved"), HtmlInputHidden).Value = 1, True, False)
-                                        objIng.IsSaved = IIf(CType(rptItemSelection.Items(index).FindControl("hidSaved"), HtmlInputHidden).Value = 0, False, True)
+                                        objIng.IsEdited = CType(rptItemSelection.Items(index).FindControl("hidEdited"), HtmlInputHidden).Value = 1
+                                        objIng.IsRemoved = CType(rptItemSelection.Items(index).FindControl("hidRemoved"), HtmlInputHidden).Value = 1
+                                        objIng.IsSaved = CType(rptItemSelection.Items(index).FindControl("hidSaved"), HtmlInputHidden).Value <> 0
                                         objIngredients.Add(objIng)
                                         Provate = Provate + CType(rptItemSelection.Items(index).FindControl("lblAmount"), Label).Text
                                     Next
@@ -699,11 +689,6 @@ Public Class CSSD_KitProduction
         Dim intSerialno As Integer = 0
         Dim intRemoveItemSlno As Integer
         intRemoveItemSlno = 0
-        Dim StrItemSlno As String
-        Dim dblSumAmount As Double = 0.0
-        Dim dblTotalAmount As Double = 0.0
-        Dim dtItems As New DataTable
-        Dim objMenu As New MenuBLL
         Dim objGen As New GenFunction
 
         LoadMandatoryFields()
@@ -959,8 +944,6 @@ Public Class CSSD_KitProduction
 
                 drnew("ChkStatus") = CType(cntrl.FindControl("hidchkstatus"), HtmlInputHidden).Value
 
-                StrItemSlno = CType(cntrl.FindControl("hdnslno"), HtmlInputHidden).Value
-
                 drnew("ItemSlno") = CType(cntrl.FindControl("hdnslno"), HtmlInputHidden).Value
 
                 If dtitem.[Select]("MedicineCode='" & CType(cntrl.FindControl("hidMedicineCode"), HtmlInputHidden).Value & "'").Count = 0 Then
@@ -985,7 +968,6 @@ Public Class CSSD_KitProduction
                     dtitem.Clear()
 
                     For i As Integer = 0 To rptItemSelection.Items.Count - 1
-                        Dim slnu As String = CType(.Items(i).FindControl("hidItemSlno"), HtmlInputHidden).Value
                         If e.CommandArgument = CType(.Items(i).FindControl("hidItemSlno"), HtmlInputHidden).Value Then
                             Dim cntrl = rptItemSelection.Controls(rptItemSelection.Controls.Count - 1).Controls(0)
 
@@ -1170,9 +1152,6 @@ Public Class CSSD_KitProduction
     End Sub
 
     Protected Sub ViewButton_Click(sender As Object, e As EventArgs) Handles ViewButton.Click
-        Dim objGen As New GenFunction
-        Dim objObservationDL As New ObservationNotesBLL
-        Dim dtNotes As New DataTable
         txtDateTo.Value = DateTime.Now.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
         txtDateFrom.Value = DateTime.Now.AddDays(-10).ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
 
@@ -1205,7 +1184,6 @@ Public Class CSSD_KitProduction
     End Sub
 
     Private Sub SearchProduct()
-        Dim Criteria = New Criteria
         Dim dtFrom As New Date
         Dim dtTo As New Date
         Dim dt As DataTable = New DataTable
@@ -1213,7 +1191,6 @@ Public Class CSSD_KitProduction
         Dim objData = New CssdBLL()
         Dim strCriteria As String = ""
         Try
-            Criteria.Clear()
             rptSearchProduct.DataSource = Nothing
             rptSearchProduct.DataBind()
             Dim OutletCode = Session("OutletCode")

@@ -42,8 +42,4 @@ Namespace Cylaza.Mediware.CAS.Domain
         End Function
     End Class
 
-    ' Observation notes are not used by Kit Production beyond being created.
-    Public Class ObservationNotesBLL
-    End Class
-
 End Namespace
