@@ -74,8 +74,8 @@ Public Class CSSD_KitProduction
             End Try
             Try
 
-                Dim objBatch As New Cylaza.Mediware.CAS.Domain.MedProductionBLL
-                txtProductNumber.Value = objBatch.GetProductNo()
+                Dim objProdBll As New Cylaza.Mediware.CAS.Domain.MedProductionBLL
+                txtProductNumber.Value = objProdBll.GetProductNo()
                 txtDate.Value = objGen.GetDateString(Date.Today, "dd/MM/yyyy")
 
 
@@ -202,9 +202,9 @@ Public Class CSSD_KitProduction
                             End If
 
                             If Not IsNothing(ViewState("Madatory")) Then
-                                Dim madatorTables As DataTable = ViewState("Madatory")
+                                Dim mandatoryFields As DataTable = ViewState("Madatory")
 
-                                If madatorTables.[Select]("[MDC_SCREEN]='PRODUCTION OF KITS' AND [MDC_FIELD]='PMN_MRP'").Count > 0 Then
+                                If mandatoryFields.[Select]("[MDC_SCREEN]='PRODUCTION OF KITS' AND [MDC_FIELD]='PMN_MRP'").Count > 0 Then
                                     If txtMrp.Value = "" Then
                                         RunScript("ShowError('Warning','MRP cannot be blank');")
                                         LoadMandatoryFields()
@@ -448,7 +448,7 @@ Public Class CSSD_KitProduction
         Dim objIngredients As New List(Of MedIngredientsDto)
         Dim objProdBll As New MedProductionBLL
         Dim ExpiryDate As DateTime
-        Dim Provate As Double
+        Dim ProductAmount As Double
 
         objGen.CheckSession()
         Try
@@ -494,9 +494,9 @@ Public Class CSSD_KitProduction
                                 Else
                                     If txtMrp.Value = "" Then
                                         If Not IsNothing(ViewState("Madatory")) Then
-                                            Dim madatorTables As DataTable = ViewState("Madatory")
+                                            Dim mandatoryFields As DataTable = ViewState("Madatory")
 
-                                            If madatorTables.[Select]("[MDC_SCREEN]='PRODUCTION OF KITS' AND [MDC_FIELD]='PMN_MRP'").Count > 0 Then
+                                            If mandatoryFields.[Select]("[MDC_SCREEN]='PRODUCTION OF KITS' AND [MDC_FIELD]='PMN_MRP'").Count > 0 Then
                                                 RunScript("ShowError('Warning','MRP cannot be blank');")
                                                 LoadMandatoryFields()
                                                 LoadRights()
@@ -554,10 +554,10 @@ Public Class CSSD_KitProduction
                                         objIng.IsRemoved = CType(rptItemSelection.Items(index).FindControl("hidRemoved"), HtmlInputHidden).Value = 1
                                         objIng.IsSaved = CType(rptItemSelection.Items(index).FindControl("hidSaved"), HtmlInputHidden).Value <> 0
                                         objIngredients.Add(objIng)
-                                        Provate = Provate + CType(rptItemSelection.Items(index).FindControl("lblAmount"), Label).Text
+                                        ProductAmount = ProductAmount + CType(rptItemSelection.Items(index).FindControl("lblAmount"), Label).Text
                                     Next
 
-                                    objProduct.ProductRate = Provate / Val(txtQuantity.Value)
+                                    objProduct.ProductRate = ProductAmount / Val(txtQuantity.Value)
 
                                     objProduct.IngredientsList = objIngredients
                                     If ddlProdType.SelectedIndex > -1 Then
@@ -800,8 +800,8 @@ Public Class CSSD_KitProduction
                 Dim Qoh As Integer = Val(CType(ctrl.FindControl("txtQoh"), HtmlInputText).Value)
                 Dim BatQnt As Integer
                 BatQnt = Val(txtQuantity.Value)
-                Dim Valdval As Integer
-                Valdval = Qty Mod BatQnt
+                Dim QtyRemainder As Integer
+                QtyRemainder = Qty Mod BatQnt
                 If Qty < BatQnt Then
                     objGen.RunScript(Me, "ShowError('Warning','Quantity Cannot be less than Batch Qty');", False)
                     CType(ctrl.FindControl("txtQTY"), HtmlInputText).Focus()
@@ -809,7 +809,7 @@ Public Class CSSD_KitProduction
                     LoadRights()
                     Exit Sub
 
-                ElseIf Valdval <> 0 Then
+                ElseIf QtyRemainder <> 0 Then
                     objGen.RunScript(Me, "ShowError('Warning','Quantity must be multiples of Batch Qty');", False)
                     CType(ctrl.FindControl("txtQTY"), HtmlInputText).Focus()
                     LoadMandatoryFields()
